@@ -11,6 +11,8 @@ Public Class clsEnv
 
     Public Shared Fields As New EnvFields
 
+    Private Shared ReadOnly xs As New Xml.Serialization.XmlSerializer(GetType(EnvFields))
+
     Private Shared Function FilePath() As String
         Return IO.Path.Combine(clsMain.AppPath, "NonWebCheck.env.xml")
     End Function
@@ -22,7 +24,6 @@ Public Class clsEnv
     '************************************************************
     Public Shared Sub serialize()
         Using sw As New IO.StreamWriter(FilePath())
-            Dim xs As New Xml.Serialization.XmlSerializer(GetType(EnvFields))
             xs.Serialize(sw, Fields)
         End Using
     End Sub
@@ -35,7 +36,6 @@ Public Class clsEnv
     Public Shared Sub deserialize()
         If Not IO.File.Exists(FilePath()) Then Exit Sub
         Using sr As New IO.StreamReader(FilePath())
-            Dim xs As New Xml.Serialization.XmlSerializer(GetType(EnvFields))
             Fields = CType(xs.Deserialize(sr), EnvFields)
         End Using
     End Sub
