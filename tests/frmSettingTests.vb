@@ -6,8 +6,7 @@ Public Class frmSettingTests
         clsMain.AppPath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name)
         If Directory.Exists(clsMain.AppPath) Then Directory.Delete(clsMain.AppPath, True)
         Directory.CreateDirectory(clsMain.AppPath)
-        clsEnv.Fields = If(saved, New clsEnv.EnvFields)
-        If saved IsNot Nothing Then clsEnv.serialize()
+        If saved IsNot Nothing Then clsEnv.Fields = saved : clsEnv.serialize()
         clsEnv.Fields = New clsEnv.EnvFields
         clsEnv.deserialize()
         Dim f As New frmSetting
