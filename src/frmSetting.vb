@@ -57,8 +57,9 @@ Public Class frmSetting
 
         Try
             ' Val reads only the leading number, so "3abc" counts as 3, while empty or non-numeric
-            ' text reads as 0 and is rejected here.
-            If CDbl(Val(txtBeep_Sec.Text)) <= 0 Then
+            ' text reads as 0 and is rejected here. It is rounded as the save rounds it, so a fraction
+            ' that would be saved as 0 (such as 0.5) is rejected too.
+            If Math.Round(Val(txtBeep_Sec.Text)) <= 0 Then
                 MessageBox.Show("更新通知時にブザーを鳴らす時間(秒)は1秒以上を入力してください    ", clsMain.ProgTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 ' Put the saved value back so the box never keeps a rejected entry.
                 txtBeep_Sec.Text = CStr(clsEnv.Fields.Beep_Sec)

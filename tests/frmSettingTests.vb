@@ -63,7 +63,7 @@ Public Class frmSettingTests
     <Fact>
     Public Sub BuzzerCheck_RefusesNonPositiveAndRestoresSavedValue()
         Dim f As frmSetting = Open("buzzer", New clsEnv.EnvFields With {.Beep_Sec = 4})
-        For Each entry As String In {"", "0", "abc"}
+        For Each entry As String In {"", "0", "0.5", "abc"}
             f.Controls("txtBeep_Sec").Text = entry
             Dim valid As Boolean = True
             Assert.Equal(clsMain.ProgTitle, BoxTitle(Sub() valid = f.ValidateChildren()))
